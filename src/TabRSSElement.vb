@@ -155,7 +155,8 @@ Public Class TabRSSElement
     End Sub
 
     Private Sub FillRSSTab()
-
+        ' Selecting the object's feed loads it; a name that is not in the list clears the tab.
+        Me.ComboRSS.SelectedIndex = Me.ComboRSS.Items.IndexOf(m_rss.m_RSSName)
     End Sub
 
     Public Sub Finish()
@@ -274,7 +275,7 @@ Public Class TabRSSElement
         Dim naf As String = dfile.Name
         naf = PathUtilities.ValidateNameForFTP("", naf)
         Dim H1 As New FileInfo(m_filename)
-        newfile = H1.DirectoryName & "\" & naf
+        newfile = Path.Combine(H1.DirectoryName, naf)
 
         ' Compared case-insensitively, as Windows paths are, so a file already in the feed folder
         ' is not copied onto itself.
