@@ -284,10 +284,11 @@ Public Class TabRSSElement
                 dfile.CopyTo(newfile, True)
             Else
                 Dim bp As New Bitmap(filename)
-                ' Other formats are re-encoded as JPEG and the last three characters of the name
-                ' are replaced, so "logo.png" becomes "logo.jpg".
-                newfile = Mid(newfile, 1, newfile.Length - 3) & "jpg"
+                ' Other formats are re-encoded as JPEG and the extension is replaced, so
+                ' "logo.png" becomes "logo.jpg".
+                newfile = Path.ChangeExtension(newfile, "jpg")
                 bp.Save(newfile, Imaging.ImageFormat.Jpeg)
+                bp.Dispose()
             End If
         End If
 
@@ -328,8 +329,9 @@ Public Class TabRSSElement
         Dim H1 As New FileInfo(m_filename)
         Dim H2 As Integer
         ' The page must sit under the feed file's folder. InStr returns 1 only when that folder is
-        ' a prefix of the page's folder.
-        H2 = InStr(abc.DirectoryName, H1.DirectoryName)
+        ' a prefix of the page's folder; the separators appended keep out a sibling folder whose
+        ' name merely starts with the same letters.
+        H2 = InStr(abc.DirectoryName & Path.DirectorySeparatorChar, H1.DirectoryName & Path.DirectorySeparatorChar)
         If H2 <> 1 Then
             MsgBox(m_ResMan.GetString("RES_BADLINKPATH"), MsgBoxStyle.OkOnly)
         Else
@@ -395,6 +397,7 @@ Public Class TabRSSElement
         End If
         Dim frm As Form = Application.OpenForms.Item(0)
         If frmlink.ShowDialog(frm) = DialogResult.Cancel Then
+            frmlink.Dispose()
             Exit Sub
         End If
         Dim str As String = frmlink.tbLink.Text
@@ -501,8 +504,14 @@ Public Class TabRSSElement
 
 
 
-        ' All five date boxes must hold integers; CInt throws on empty or non-numeric text.
-        Dim dt1 As DateTime = New DateTime(CInt(tbItemYear.Text), CType(tbItemMonth.Text, Integer), CInt(tbItemDay.Text), CInt(tbItemHour.Text), CInt(tbItemMin.Text), 0)
+        ' All five date boxes must hold integers that make a real date; otherwise the item keeps
+        ' its stored date.
+        Dim dt1 As DateTime
+        Try
+            dt1 = New DateTime(CInt(tbItemYear.Text), CType(tbItemMonth.Text, Integer), CInt(tbItemDay.Text), CInt(tbItemHour.Text), CInt(tbItemMin.Text), 0)
+        Catch ex As Exception
+            dt1 = DateTime.Parse(node.SelectSingleNode("pubDate").InnerText)
+        End Try
 
         ' Stored in UTC in RFC 1123 form ("r"), which DateTime.Parse reads back in LoadRSS and
         ' TreeView1_AfterSelect.
@@ -612,7 +621,8 @@ Public Class TabRSSElement
 
             ' MounthStringNewRSS always writes every channel child, including an empty <image />.
             ' A file without them, or with an item whose pubDate does not parse, throws into the
-            ' Catch below, which shows the error and stops loading the remaining items.
+            ' Catch below, which shows the error, stops loading the remaining items and clears
+            ' m_filename, so that the partly loaded feed is never saved over the file.
             nodelist = nodelist(0).SelectNodes("image")
             node = nodelist(0).SelectSingleNode("url")
             If Not node Is Nothing Then
@@ -669,7 +679,7 @@ Public Class TabRSSElement
                 End If
                 Dim enclosurenode As XmlNode = node.SelectSingleNode("enclosure")
                 ' The file keeps the enclosure address in the url attribute, but the editor reads
-                ' the element text. So the address is copied into the text in "./" form when it
+                ' the element text. So the address is copied into the text, in "./" form when it
                 ' lies under the channel link.
                 Dim attributenode As XmlAttribute = enclosurenode.Attributes.GetNamedItem("url")
 
@@ -677,6 +687,8 @@ Public Class TabRSSElement
                     tgt = attributenode.InnerText
                     If tgt.StartsWith(tbRSSLink.Text) Then
                         node.SelectSingleNode("enclosure").InnerText = "." & Mid(tgt, tbRSSLink.Text.Length)
+                    Else
+                        node.SelectSingleNode("enclosure").InnerText = tgt
                     End If
                 End If
 
@@ -687,12 +699,16 @@ Public Class TabRSSElement
             Next
         Catch ex As Exception
             MsgBox(ex.ToString)
+            m_filename = ""
         End Try
+        ' Filling the boxes above raised TextChanged; the feed is unmodified as loaded.
+        m_modified = False
 
     End Sub
 
     Private Sub SaveFiles()
-        'Save rss file
+        'Save rss file; there is none after a failed load or a cancelled New.
+        If m_filename = "" Then Exit Sub
         UpdateCurrentNode()
 
         m_modified = False
@@ -837,12 +853,12 @@ Public Class TabRSSElement
                 Dim filename As String
 
                 ' For "./" enclosures the length is the size of the local file under m_path_RSS.
-                ' Absolute addresses get 0.
+                ' Absolute addresses, and files that are not there, get 0.
                 Dim pos As Integer = 0
                 If InStr(strtmp, "./") = 1 Then
                     filename = tbRSSLink.Text & Mid(strtmp, 3)
                     H = New FileInfo(m_path_RSS & "\" & Mid(strtmp, 3))
-                    pos = H.Length
+                    If H.Exists Then pos = H.Length
                 Else
                     filename = strtmp
                 End If
@@ -1042,11 +1058,24 @@ Public Class TabRSSElement
         m_modified = False
 
         Dim formrss As New FormRSSName(Me)
-        If formrss.ShowDialog = DialogResult.Cancel Then Exit Sub
+        If formrss.ShowDialog = DialogResult.Cancel Then
+            formrss.Dispose()
+            Exit Sub
+        End If
 
         m_rss.m_RSSName = formrss.txtRSSName.Text
         m_filename = m_kernel.WebPath & m_rss.m_RSSName & "_rss.xml"
         formrss.Dispose()
+        ' A feed that already has this name is opened, not overwritten: choosing it in the list
+        ' loads it, and one that is chosen already is loaded again.
+        If File.Exists(m_filename) Then
+            If Me.ComboRSS.SelectedItem = m_rss.m_RSSName Then
+                LoadRSS(m_filename)
+            Else
+                Me.ComboRSS.SelectedItem = m_rss.m_RSSName
+            End If
+            Exit Sub
+        End If
 
         m_xmld = New XmlDocument
         Dim strtmp As String = MounthStringNewRSS()

@@ -159,6 +159,26 @@ Public Class TabTests
     End Sub
 
     <Fact>
+    Public Sub NewWithAnExistingNameOpensThatFeed()
+        WriteFeed("a", "Feed A", Item("Keep", #1/5/2024 12:00:00 PM#))
+        WriteFeed("b", "Feed B")
+        Show("b")
+        ' First from another feed, then from the same one.
+        For i As Integer = 1 To 2
+            WhenShown("FormRSSName", Sub(d)
+                                         Ctl(Of TextBox)("txtRSSName", d).Text = "a"
+                                         Ctl(Of Button)("ButOk", d).Focus()
+                                         Ctl(Of Button)("ButOk", d).PerformClick()
+                                     End Sub)
+            Click("ButNew")
+            Assert.Equal({"a", "Feed A"}, {CStr(Ctl(Of ComboBox)("ComboRSS").SelectedItem), Box("tbRSSTitle").Text})
+            Assert.Equal({"05-01-2024 - Keep"}, Nodes())
+        Next
+        m_tab.Finish()
+        Assert.Equal("Keep", Saved("a").SelectSingleNode("//item/title").InnerText)
+    End Sub
+
+    <Fact>
     Public Sub ItemsAreSavedAsRss20WithAbsoluteLinksEnclosuresAndDates()
         WriteFeed("news", "News")
         File.WriteAllBytes(m_dir & "clip.mp4", New Byte(1233) {})
@@ -195,6 +215,42 @@ Public Class TabTests
         Assert.Equal({"01-06-2024 - Second", "06-05-2024 - First"}, Nodes())
         Ctl(Of TreeView)("TreeView1").SelectedNode = Ctl(Of TreeView)("TreeView1").Nodes(1)
         Assert.Equal({"./page.htm", "./clip.mp4", "10", "30"}, {Box("tbItemLink").Text, Box("tbItemEnclosure").Text, Box("tbItemHour").Text, Box("tbItemMin").Text})
+    End Sub
+
+    <Fact>
+    Public Sub SaveKeepsOutsideEnclosuresAndStoredDates()
+        WriteFeed("news", "News", "<item><title>Show</title><enclosure url=""http://cdn.com/ep1.mp3"" length=""5000"" type=""audio/mp3"" />" &
+                  "<pubDate>Fri, 05 Jan 2024 12:00:00 GMT</pubDate></item>")
+        Show("news")
+        Ctl(Of TabControl)("TabControl1").SelectedIndex = 1
+        Ctl(Of TreeView)("TreeView1").SelectedNode = Ctl(Of TreeView)("TreeView1").Nodes(0)
+        Assert.Equal("http://cdn.com/ep1.mp3", Box("tbItemEnclosure").Text)
+        Box("tbItemMonth").Text = "13"
+        Click("ButAddArticle")
+        Type("tbItemEnclosure", "gone.mp3")
+        m_tab.Finish()
+
+        Dim items As XmlNodeList = Saved("news").SelectNodes("//item")
+        Assert.Equal({"http://site.com/gone.mp3", "0"}, {items(0)("enclosure").GetAttribute("url"), items(0)("enclosure").GetAttribute("length")})
+        Assert.Equal({"http://cdn.com/ep1.mp3", "Fri, 05 Jan 2024 12:00:00 GMT"}, {items(1)("enclosure").GetAttribute("url"), items(1)("pubDate").InnerText})
+    End Sub
+
+    <Fact>
+    Public Sub PartlyReadFeedIsNeverSavedOverItsFile()
+        WriteFeed("part", "Part", Item("Good", #1/5/2024 12:00:00 PM#), "<item><title>Bad</title><pubDate>someday</pubDate></item>", Item("Later", #3/1/2024 12:00:00 PM#))
+        WriteFeed("b", "Feed B")
+        Dim before As String = File.ReadAllText(m_dir & "part_rss.xml")
+        Dim log As New List(Of String)
+        Answer("OK", log)
+        Show("part")
+        Box("tbRSSTitle").Text = "Changed"
+        Answer("Yes", log)
+        Ctl(Of ComboBox)("ComboRSS").SelectedItem = "b"
+        Answer("OK", log)
+        Show("part")
+        m_tab.Finish()
+        Assert.Equal({3, "Warning"}, {log.Count, log(1)})
+        Assert.Equal(before, File.ReadAllText(m_dir & "part_rss.xml"))
     End Sub
 
     <Fact>
