@@ -112,9 +112,9 @@ Public Class TabRSSElement
         For Each rssname As String In xmlfiles
 
             Dim f1 As New FileInfo(rssname)
-            Dim sdelect As String = Mid(f1.Name, 1, f1.Name.Length - "_rss.xml".Length)
+            Dim feedname As String = Mid(f1.Name, 1, f1.Name.Length - "_rss.xml".Length)
 
-            Me.ComboRSS.Items.Add(sdelect)
+            Me.ComboRSS.Items.Add(feedname)
         Next
         Me.ComboRSS.EndUpdate()
         ' Assigning SelectedItem raises SelectedIndexChanged when the name is in the list, and
@@ -272,10 +272,10 @@ Public Class TabRSSElement
 
         Dim dfile As New FileInfo(filename)
 
-        Dim naf As String = dfile.Name
-        naf = PathUtilities.ValidateNameForFTP("", naf)
-        Dim H1 As New FileInfo(m_filename)
-        newfile = Path.Combine(H1.DirectoryName, naf)
+        Dim safename As String = dfile.Name
+        safename = PathUtilities.ValidateNameForFTP("", safename)
+        Dim feedfile As New FileInfo(m_filename)
+        newfile = Path.Combine(feedfile.DirectoryName, safename)
 
         ' Compared case-insensitively, as Windows paths are, so a file already in the feed folder
         ' is not copied onto itself.
@@ -294,7 +294,7 @@ Public Class TabRSSElement
 
         dfile = New FileInfo(newfile)
 
-        ' Stored in relative form; MounthStringNewRSS joins it to the channel link.
+        ' Stored in relative form; BuildNewRSSString joins it to the channel link.
         tbRSSImageURL.Text = "./" & dfile.Name
         m_modified = True
 
@@ -323,21 +323,21 @@ Public Class TabRSSElement
         FileDialog1.Dispose()
         If filename = "" Then Exit Sub
 
-        Dim abc As New FileInfo(filename)
+        Dim pagefile As New FileInfo(filename)
         ' The dialog reopens in the last browsed folder, even when the page is rejected.
-        m_path_link = abc.DirectoryName
-        Dim H1 As New FileInfo(m_filename)
-        Dim H2 As Integer
+        m_path_link = pagefile.DirectoryName
+        Dim feedfile As New FileInfo(m_filename)
+        Dim prefixpos As Integer
         ' The page must sit under the feed file's folder. InStr returns 1 only when that folder is
         ' a prefix of the page's folder; the separators appended keep out a sibling folder whose
         ' name merely starts with the same letters.
-        H2 = InStr(abc.DirectoryName & Path.DirectorySeparatorChar, H1.DirectoryName & Path.DirectorySeparatorChar)
-        If H2 <> 1 Then
+        prefixpos = InStr(pagefile.DirectoryName & Path.DirectorySeparatorChar, feedfile.DirectoryName & Path.DirectorySeparatorChar)
+        If prefixpos <> 1 Then
             MsgBox(m_ResMan.GetString("RES_BADLINKPATH"), MsgBoxStyle.OkOnly)
         Else
             ' Skips the folder and its trailing backslash. Folder "C:\w" (4 characters) and page
             ' "C:\w\news\a.htm" give "news\a.htm", stored as "./news/a.htm".
-            Dim tempstr As String = Mid(filename, H1.DirectoryName.Length + 2)
+            Dim tempstr As String = Mid(filename, feedfile.DirectoryName.Length + 2)
             tbItemLink.Text = "./" & tempstr.Replace("\", "/")
             m_modified = True
         End If
@@ -356,11 +356,11 @@ Public Class TabRSSElement
         If filename = "" Then Exit Sub
 
         Dim dfile As New FileInfo(filename)
-        Dim naf As String = dfile.Name
-        naf = PathUtilities.ValidateNameForFTP("", naf)
+        Dim safename As String = dfile.Name
+        safename = PathUtilities.ValidateNameForFTP("", safename)
 
-        Dim H1 As New FileInfo(m_filename)
-        newfile = H1.DirectoryName & "\" & naf
+        Dim feedfile As New FileInfo(m_filename)
+        newfile = feedfile.DirectoryName & "\" & safename
 
         If filename.ToLower <> newfile.ToLower Then
             ' Enclosures are copied into the feed file's folder under an FTP-valid name, so the
@@ -455,8 +455,8 @@ Public Class TabRSSElement
     ''' </summary>
     Private Function ClearXMLNode(ByVal node As XmlNode, ByVal field As String)
         node.RemoveChild(node.SelectSingleNode(field))
-        Dim titleelement As XmlElement = node.OwnerDocument.CreateElement(field)
-        node.AppendChild(titleelement)
+        Dim emptyelement As XmlElement = node.OwnerDocument.CreateElement(field)
+        node.AppendChild(emptyelement)
     End Function
 
     Private Sub UpdateCurrentNode()
@@ -519,7 +519,7 @@ Public Class TabRSSElement
 
         Dim strdate As String = Format(dt1.Day, "00") & "-" & Format(dt1.Month, "00") & "-" & Format(dt1.Year, "0000")
 
-        ' Keeps the "dd-mm-yyyy - title" form that InsertNodeInTreview parses. The node is not
+        ' Keeps the "dd-mm-yyyy - title" form that InsertNodeInTreeView parses. The node is not
         ' moved when its date changes.
         m_currenttreenode.Text = strdate & " - " & tbItemTitle.Text
 
@@ -540,29 +540,29 @@ Public Class TabRSSElement
         ' With no file loaded, a document is started from the current channel fields.
         If m_xmld Is Nothing Then
             m_xmld = New XmlDocument
-            m_xmld.LoadXml(MounthStringNewRSS())
+            m_xmld.LoadXml(BuildNewRSSString())
         End If
         Dim elementnode As XmlElement = m_xmld.CreateElement("item")
         ' New items go first in the channel, matching position 0 in the tree.
         m_xmld.GetElementsByTagName("channel")(0).PrependChild(elementnode)
 
-        Dim titleelement As XmlElement = m_xmld.CreateElement("title")
-        titleelement.InnerXml = "<![CDATA[" & newentrytitle & "]]>"
-        elementnode.AppendChild(titleelement)
+        Dim childelement As XmlElement = m_xmld.CreateElement("title")
+        childelement.InnerXml = "<![CDATA[" & newentrytitle & "]]>"
+        elementnode.AppendChild(childelement)
 
-        titleelement = m_xmld.CreateElement("link")
-        elementnode.AppendChild(titleelement)
+        childelement = m_xmld.CreateElement("link")
+        elementnode.AppendChild(childelement)
 
-        titleelement = m_xmld.CreateElement("description")
-        elementnode.AppendChild(titleelement)
+        childelement = m_xmld.CreateElement("description")
+        elementnode.AppendChild(childelement)
 
-        titleelement = m_xmld.CreateElement("enclosure")
-        elementnode.AppendChild(titleelement)
+        childelement = m_xmld.CreateElement("enclosure")
+        elementnode.AppendChild(childelement)
 
 
-        titleelement = m_xmld.CreateElement("pubDate")
-        titleelement.InnerText = DateTime.UtcNow.ToString("R")
-        elementnode.AppendChild(titleelement)
+        childelement = m_xmld.CreateElement("pubDate")
+        childelement.InnerText = DateTime.UtcNow.ToString("R")
+        elementnode.AppendChild(childelement)
 
         Dim treenode As New TreeNode
         treenode.Text = strdate & " - " & newentrytitle
@@ -606,7 +606,7 @@ Public Class TabRSSElement
             m_xmld.Load(m_filename)
 
             Dim nodelist As XmlNodeList
-            Dim titleelement As XmlElement
+            Dim childelement As XmlElement
             Dim node As XmlNode
             nodelist = m_xmld.GetElementsByTagName("channel")
             tbRSSTitle.Text = nodelist(0).SelectSingleNode("title").InnerText
@@ -619,7 +619,7 @@ Public Class TabRSSElement
             Me.tbRSSEmailEditor.Text = nodelist(0).SelectSingleNode("managingEditor").InnerText
             tbRSSEmailWebMaster.Text = nodelist(0).SelectSingleNode("webMaster").InnerText
 
-            ' MounthStringNewRSS always writes every channel child, including an empty <image />.
+            ' BuildNewRSSString always writes every channel child, including an empty <image />.
             ' A file without them, or with an item whose pubDate does not parse, throws into the
             ' Catch below, which shows the error, stops loading the remaining items and clears
             ' m_filename, so that the partly loaded feed is never saved over the file.
@@ -631,7 +631,7 @@ Public Class TabRSSElement
                 If tgt.StartsWith(tbRSSLink.Text) Then
                     ' The channel link ends in "/" (tbRSSLink_Validating adds it), and Mid starts
                     ' at that last character. So the link followed by "img.jpg" becomes
-                    ' "./img.jpg". MounthStringNewRSS and SaveRSS undo this by appending the text
+                    ' "./img.jpg". BuildNewRSSString and SaveRSS undo this by appending the text
                     ' after "./" to the link.
                     tbRSSImageURL.Text = "." & Mid(tgt, tbRSSLink.Text.Length)
                 End If
@@ -645,24 +645,24 @@ Public Class TabRSSElement
             ' return Nothing.
             For Each node In nodelist
                 If node.SelectSingleNode("title") Is Nothing Then
-                    titleelement = m_xmld.CreateElement("title")
-                    node.AppendChild(titleelement)
+                    childelement = m_xmld.CreateElement("title")
+                    node.AppendChild(childelement)
                 End If
                 If node.SelectSingleNode("description") Is Nothing Then
-                    titleelement = m_xmld.CreateElement("description")
-                    node.AppendChild(titleelement)
+                    childelement = m_xmld.CreateElement("description")
+                    node.AppendChild(childelement)
                 End If
                 If node.SelectSingleNode("link") Is Nothing Then
-                    titleelement = m_xmld.CreateElement("link")
-                    node.AppendChild(titleelement)
+                    childelement = m_xmld.CreateElement("link")
+                    node.AppendChild(childelement)
                 End If
                 If node.SelectSingleNode("enclosure") Is Nothing Then
-                    titleelement = m_xmld.CreateElement("enclosure")
-                    node.AppendChild(titleelement)
+                    childelement = m_xmld.CreateElement("enclosure")
+                    node.AppendChild(childelement)
                 End If
                 If node.SelectSingleNode("pubDate") Is Nothing Then
-                    titleelement = m_xmld.CreateElement("pubDate")
-                    node.AppendChild(titleelement)
+                    childelement = m_xmld.CreateElement("pubDate")
+                    node.AppendChild(childelement)
                 End If
 
                 Dim mytitle As String = node.SelectSingleNode("title").InnerText
@@ -695,7 +695,7 @@ Public Class TabRSSElement
                 Dim description As String = strdate & " - " & mytitle
                 Dim treenode As New TreeNode(description)
                 treenode.Tag = node
-                InsertNodeInTreview(TreeView1, treenode)
+                InsertNodeInTreeView(TreeView1, treenode)
             Next
         Catch ex As Exception
             MsgBox(ex.ToString)
@@ -715,7 +715,7 @@ Public Class TabRSSElement
         SaveRSS()
     End Sub
 
-    Function MounthStringNewRSS() As String
+    Function BuildNewRSSString() As String
         Dim strnewrss As String
 
         strnewrss = "<?xml version=""1.0"" encoding=""utf-8"" ?>" & _
@@ -802,9 +802,9 @@ Public Class TabRSSElement
     Private Sub SaveRSS()
 
         Dim strtmp As String
-        Dim H As New FileInfo(m_filename)
+        Dim enclosurefile As FileInfo
         Dim xmldtmp As XmlDocument = New XmlDocument
-        Dim strnewrss As String = MounthStringNewRSS()
+        Dim strnewrss As String = BuildNewRSSString()
         xmldtmp.LoadXml(strnewrss)
         Dim elementtmp As XmlElement
         Dim elementnodes As XmlNodeList = xmldtmp.GetElementsByTagName("channel")
@@ -854,11 +854,11 @@ Public Class TabRSSElement
 
                 ' For "./" enclosures the length is the size of the local file under m_path_RSS.
                 ' Absolute addresses, and files that are not there, get 0.
-                Dim pos As Integer = 0
+                Dim enclosurelength As Integer = 0
                 If InStr(strtmp, "./") = 1 Then
                     filename = tbRSSLink.Text & Mid(strtmp, 3)
-                    H = New FileInfo(m_path_RSS & "\" & Mid(strtmp, 3))
-                    If H.Exists Then pos = H.Length
+                    enclosurefile = New FileInfo(m_path_RSS & "\" & Mid(strtmp, 3))
+                    If enclosurefile.Exists Then enclosurelength = enclosurefile.Length
                 Else
                     filename = strtmp
                 End If
@@ -874,7 +874,7 @@ Public Class TabRSSElement
                 elementtmp.Attributes.Append(urlattribute)
 
                 Dim lengthattribute As XmlAttribute = xmldtmp.CreateAttribute("length")
-                lengthattribute.InnerText = pos.ToString
+                lengthattribute.InnerText = enclosurelength.ToString
                 elementtmp.Attributes.Append(lengthattribute)
 
                 Dim typeattribute As XmlAttribute = xmldtmp.CreateAttribute("type")
@@ -941,7 +941,7 @@ Public Class TabRSSElement
         tbRSSEmailWebMaster.Text = ""
     End Sub
 
-    Private Sub InsertNodeInTreview(ByRef treeview As TreeView, ByVal nodetoinsert As TreeNode)
+    Private Sub InsertNodeInTreeView(ByRef treeview As TreeView, ByVal nodetoinsert As TreeNode)
 
         ' The node text must start with zero-padded "dd-mm-yyyy", as LoadRSS, UpdateCurrentNode
         ' and ButAddArticle build it. Day, month and year are read from fixed positions 1, 4 and
@@ -999,9 +999,9 @@ Public Class TabRSSElement
         For Each rssname As String In xmlfiles
 
             Dim f1 As New FileInfo(rssname)
-            Dim sdelect As String = Mid(f1.Name, 1, f1.Name.Length - "_rss.xml".Length)
+            Dim feedname As String = Mid(f1.Name, 1, f1.Name.Length - "_rss.xml".Length)
 
-            Me.ComboRSS.Items.Add(sdelect)
+            Me.ComboRSS.Items.Add(feedname)
         Next
         Me.ComboRSS.EndUpdate()
         ' After the rebuild the selection is -1, so selecting the current name again raises
@@ -1078,7 +1078,7 @@ Public Class TabRSSElement
         End If
 
         m_xmld = New XmlDocument
-        Dim strtmp As String = MounthStringNewRSS()
+        Dim strtmp As String = BuildNewRSSString()
         m_xmld.LoadXml(strtmp)
         ' The file is written at once with the default channel values. The combo box is not
         ' refreshed here; Timer1_Tick adds the name when the file count changes.
@@ -1119,7 +1119,7 @@ Public Class TabRSSElement
 
     End Sub
 
-    Private Sub SC_PenelTE_CallBackProc(ByRef m As System.Windows.Forms.Message) Handles SC_PanelTE.CallBackProc
+    Private Sub SC_PanelTE_CallBackProc(ByRef m As System.Windows.Forms.Message) Handles SC_PanelTE.CallBackProc
         Select Case m.Msg
             ' WM_GETDLGCODE is answered with DLGC_WANTALLKEYS (4), so Tab, Enter and arrow keys
             ' reach the text editor in PanelTE instead of moving focus between controls.
