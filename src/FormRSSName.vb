@@ -23,7 +23,7 @@ Public Class FormRSSName
         Dim sval As String = txtRSSName.Text
         Dim i As Integer
         If sval = "" Then
-            Dim ret As MsgBoxResult = MsgBox(m_formparent.m_ResMan.GetString("RES_ERROREMPTY"), MsgBoxStyle.OkCancel Or MsgBoxStyle.YesNo Or MsgBoxStyle.Critical Or MsgBoxStyle.Question, m_formparent.m_ResMan.GetString("RES_ERROR"))
+            Dim ret As MsgBoxResult = MsgBox(m_formparent.m_ResMan.GetString("RES_ERROREMPTY"), MsgBoxStyle.Exclamation Or MsgBoxStyle.RetryCancel, m_formparent.m_ResMan.GetString("RES_ERROR"))
             If ret = MsgBoxResult.Cancel Then
                 txtRSSName.Undo()
             Else
@@ -37,7 +37,7 @@ Public Class FormRSSName
             Dim c As Char = Mid(sval, i, 1)
             If (c >= "0" And c <= "9") Or (c >= "a" And c <= "z") Or (c >= "A" And c <= "Z") Or (c = "_") Or (c = ".") Or (c = "-") Then
             Else
-                Dim ret As MsgBoxResult = MsgBox(m_formparent.m_ResMan.GetString("RES_INVALIDNAME"), MsgBoxStyle.OkCancel Or MsgBoxStyle.YesNo Or MsgBoxStyle.Critical Or MsgBoxStyle.Question, m_formparent.m_ResMan.GetString("RES_ERROR"))
+                Dim ret As MsgBoxResult = MsgBox(m_formparent.m_ResMan.GetString("RES_INVALIDNAME"), MsgBoxStyle.Exclamation Or MsgBoxStyle.RetryCancel, m_formparent.m_ResMan.GetString("RES_ERROR"))
                 If ret = MsgBoxResult.Cancel Then
                     txtRSSName.Undo()
                 Else

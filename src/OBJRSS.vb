@@ -137,8 +137,6 @@ Public Class OBJRSS
     End Property
 
     Public Overrides Function Load(ByVal fio As KernFileIO.KernFileIO) As Boolean
-        Dim ref As String = ""
-
         Try
             fio.LoadStringW(m_RSSName)
             ' "NULL" stands for an empty name in the saved file, so a name that really is "NULL"
@@ -199,7 +197,7 @@ Public Class OBJRSS
 
         ' The frame branch puts the image on the "Inner" div, whose id ExportHTMLLayoutObjectPre
         ' emits with the same suffix.
-        If strCSSFrame.Count > 0 Then
+        If strCSSFrame.Length > 0 Then
             MyBase.ExportCSSObject(fio, strCSSObj, strCSSFrame, userid, zindex, visible, x, y, w, h)
             fio.WriteString("#" & userid & "Inner {width:" & w & "px;height:" & h & "px;background:url('" & strImg & "');background-repeat:no-repeat;}")
         Else
@@ -218,7 +216,7 @@ Public Class OBJRSS
         RssPath = m_kernel.FileToRelatifPathWeb(RssPath)
 
         fio.WriteString("<a href=""" & RssPath & """>")
-        If strFrameStart.Count > 0 Then
+        If strFrameStart.Length > 0 Then
             fio.WriteString("<div id='" & userid & "'>")
             fio.WriteString("    " & strFrameStart)
             fio.WriteString("    <div id='" & userid & "Inner'></div>")
@@ -236,8 +234,7 @@ Public Class OBJRSS
         ' beyond ten are dropped and ",1" is appended.
         Dim strarr() As String = LMSplitString(strBaseParam, ",")
 
-        Dim strParams As String = ""
-        strParams = strarr(0) & "," & strarr(1) & "," & strarr(2) & "," & strarr(3) & "," & strarr(4)
+        Dim strParams As String = strarr(0) & "," & strarr(1) & "," & strarr(2) & "," & strarr(3) & "," & strarr(4)
         strParams = strParams & "," & strarr(5) & "," & strarr(6) & "," & strarr(7) & "," & strarr(8) & "," & strarr(9) & ",1"
         fio.WriteString("LMObjects[objindex++] = LMDiv(" & strParams & ");")
         Return True

@@ -50,9 +50,6 @@ Public Class TabRSSElement
                 Me.ButItemEnclosure.Enabled = False
                 Me.ButRSSImageURL.Enabled = False
             Else
-                Dim abc As System.IO.FileInfo = New System.IO.FileInfo(m_filename2)
-                Dim shortname As String = Mid(abc.Name, 1, abc.Name.Length - abc.Extension.Length)
-
                 Me.ButItemLink.Enabled = True
                 Me.ButItemEnclosure.Enabled = True
                 Me.ButRSSImageURL.Enabled = True
@@ -65,11 +62,11 @@ Public Class TabRSSElement
     ''' Writes are ignored until Init has run, so text changes raised while the controls are filled
     ''' during construction do not mark the feed as modified.
     ''' </summary>
-    Private Property m_modified() As String
+    Private Property m_modified() As Boolean
         Get
             Return m_modified2
         End Get
-        Set(ByVal Value As String)
+        Set(ByVal Value As Boolean)
             If m_blnInitDone = False Then Exit Property
 
             m_modified2 = Value
@@ -306,7 +303,6 @@ Public Class TabRSSElement
         Dim filter As String = "(*.htm,*.html,*.asp,*.php)|*.htm;*.html;*.asp;*.php|(*.*)|*.*"
 
         Dim filename As String
-        Dim newfile As String
         Dim FileDialog1 As New OpenFileDialog
         FileDialog1.InitialDirectory = m_path_link
         FileDialog1.RestoreDirectory = True
@@ -319,7 +315,7 @@ Public Class TabRSSElement
         FileDialog1.ValidateNames = True
         FileDialog1.ShowDialog(Me.Parent)
 
-        filename = FileDialog1.FileName()
+        filename = FileDialog1.FileName
         FileDialog1.Dispose()
         If filename = "" Then Exit Sub
 
@@ -392,7 +388,7 @@ Public Class TabRSSElement
         frmlink.tbLink.Text = m_te.GetLink()
         ' GetLink returns the target in double quotes. The first and last characters are stripped
         ' for editing and put back before SetLink; empty input is passed unquoted.
-        If Mid(frmlink.tbLink.Text, 1) <> "" Then
+        If frmlink.tbLink.Text <> "" Then
             frmlink.tbLink.Text = Mid(frmlink.tbLink.Text, 2, frmlink.tbLink.Text.Length - 2)
         End If
         Dim frm As Form = Application.OpenForms.Item(0)
@@ -424,8 +420,8 @@ Public Class TabRSSElement
             Me.PanelTE.Enabled = True
             PanelTE.Visible = True
         End If
-        m_currenttreenode = TreeView1.SelectedNode()
-        Dim objArticle As Object = TreeView1.SelectedNode().Tag
+        m_currenttreenode = TreeView1.SelectedNode
+        Dim objArticle As XmlNode = TreeView1.SelectedNode.Tag
 
         If objArticle Is Nothing Then Exit Sub
 
@@ -453,11 +449,11 @@ Public Class TabRSSElement
     ''' The fresh empty element is appended at the end of the item, so child order changes. That
     ''' does no harm because SaveRSS writes the children in a fixed order.
     ''' </summary>
-    Private Function ClearXMLNode(ByVal node As XmlNode, ByVal field As String)
+    Private Sub ClearXMLNode(ByVal node As XmlNode, ByVal field As String)
         node.RemoveChild(node.SelectSingleNode(field))
         Dim emptyelement As XmlElement = node.OwnerDocument.CreateElement(field)
         node.AppendChild(emptyelement)
-    End Function
+    End Sub
 
     Private Sub UpdateCurrentNode()
         If m_currenttreenode Is Nothing Then Exit Sub
@@ -508,7 +504,7 @@ Public Class TabRSSElement
         ' its stored date.
         Dim dt1 As DateTime
         Try
-            dt1 = New DateTime(CInt(tbItemYear.Text), CType(tbItemMonth.Text, Integer), CInt(tbItemDay.Text), CInt(tbItemHour.Text), CInt(tbItemMin.Text), 0)
+            dt1 = New DateTime(CInt(tbItemYear.Text), CInt(tbItemMonth.Text), CInt(tbItemDay.Text), CInt(tbItemHour.Text), CInt(tbItemMin.Text), 0)
         Catch ex As Exception
             dt1 = DateTime.Parse(node.SelectSingleNode("pubDate").InnerText)
         End Try
@@ -1078,8 +1074,7 @@ Public Class TabRSSElement
         End If
 
         m_xmld = New XmlDocument
-        Dim strtmp As String = BuildNewRSSString()
-        m_xmld.LoadXml(strtmp)
+        m_xmld.LoadXml(BuildNewRSSString())
         ' The file is written at once with the default channel values. The combo box is not
         ' refreshed here; Timer1_Tick adds the name when the file count changes.
         m_xmld.Save(m_filename)
@@ -1096,7 +1091,7 @@ Public Class TabRSSElement
         Dim ext As String
         If Not u.GetNewPageFromLibrairie(Me, newfilename, ext) Then Exit Sub
 
-        Dim otherkernel As LMHypKernelWrp11.CLMKernel = CType(m_kernel.GetTempKernel(newfilename), LMHypKernelWrp11.CLMKernel)
+        Dim otherkernel As LMHypKernelWrp11.CLMKernel = m_kernel.GetTempKernel(newfilename)
         Dim OtherPage As LMHypPageWRP11.CLMPage
         otherkernel.GetObjectFromName(otherkernel.GetPageObjectName, OtherPage)
         OtherPage.SetWebExtension(ext)
